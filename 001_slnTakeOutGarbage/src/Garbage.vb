@@ -38,8 +38,8 @@ Module Garbage
         Console.Read()
     End Sub
     Sub main()
-        ' With no argument, the no-collection case always runs.
-        main("ON")
+        ' With no argument, the no-collection case runs.
+        main(If(Command() = "", "ON", Command()))
 
     End Sub
 
