@@ -33,6 +33,40 @@ Public Class SerialMouseTests
         End Using
     End Sub
 
+    ' A mouse of its own on socat's standard input, in another folder; socat ends when its
+    ' input closes, or when the port is closed.
+    Private Function StartMouse() As Process
+        Environment.CurrentDirectory = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "lostmouse")).FullName
+        IO.File.Delete("COM1")
+        Dim psiMouse As New ProcessStartInfo("socat", "PTY,link=COM1,raw,echo=0,wait-slave STDIO")
+        psiMouse.UseShellExecute = False
+        psiMouse.RedirectStandardInput = True
+        psiMouse.RedirectStandardOutput = True
+        Dim prcMouse = Process.Start(psiMouse)
+        While Not IO.File.Exists("COM1")
+            Threading.Thread.Sleep(100)
+        End While
+        Return prcMouse
+    End Function
+
+    <Fact>
+    Public Sub ALostMouseShowsInTheStatusAndClosingTheFormClosesThePort()
+        Dim prcMouse = StartMouse()
+        Using frmMouse As New frmMouseForm
+            frmMouse.Show()
+            prcMouse.StandardInput.Close()
+            WaitFor(frmMouse.Controls("lblStatus"), "Input/output error")
+        End Using
+        prcMouse = StartMouse()
+        Using frmMouse As New frmMouseForm
+            frmMouse.Show()
+            prcMouse.StandardInput.BaseStream.Write({1, 2, 3, 4, 5, 6}, 0, 6)
+            prcMouse.StandardInput.BaseStream.Flush()
+            WaitFor(frmMouse.Controls("lblDisplay"), "1 - 2 - 3 - 4 - 5 - 6")
+        End Using
+        Assert.True(prcMouse.WaitForExit(5000), "the port stays open")
+    End Sub
+
     <Fact>
     Public Sub OpenThrowsWithoutThePortAndReadReturnsMinusOneWithNothingWaiting()
         Dim rsPort As New Rs232

@@ -38,6 +38,13 @@ Public Class Rs232
     End Function
 
     ''' <summary>
+    ''' Closes the port, if Open made it.
+    ''' </summary>
+    Public Sub Close()
+        If Not m_Port Is Nothing Then m_Port.Close()
+    End Sub
+
+    ''' <summary>
     ''' The bytes of the last Read.
     ''' </summary>
     Public ReadOnly Property InputStreamString() As String

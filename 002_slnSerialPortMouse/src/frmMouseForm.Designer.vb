@@ -7,6 +7,7 @@ Partial Public Class frmMouseForm
             If Not (components Is Nothing) Then
                 components.Dispose()
             End If
+            m_CommPort.Close()
         End If
         MyBase.Dispose(disposing)
     End Sub

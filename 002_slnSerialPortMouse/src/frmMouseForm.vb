@@ -84,7 +84,7 @@ Partial Public Class frmMouseForm
             End If
 
         Catch ex As Exception
-
+            lblStatus.Text = ex.Message
         End Try
 
 

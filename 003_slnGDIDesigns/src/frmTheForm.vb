@@ -30,6 +30,8 @@ Public Class frmTheForm
 		Dim pen As New Pen(lgBrush)
 		g.DrawRectangle(pen, rect)
 		g.FillRectangle(lgBrush, rect)
+		pen.Dispose()
+		lgBrush.Dispose()
 
 
 	End Sub
