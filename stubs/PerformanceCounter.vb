@@ -8,7 +8,7 @@ Class PerformanceCounter
     End Sub
 
     Public Function NextValue() As Single
-        Return CSng(pfcMono.RawValue \ 1048576)
+        Return pfcMono.RawValue \ 1048576
     End Function
 
 End Class
